@@ -58,7 +58,7 @@ Public Class JobTests
                 Loop
                 Assert.Contains("C:\Data\SpellCheck", IO.File.ReadAllText(values))
             Finally
-                program.Kill()
+                If Not program.HasExited Then program.Kill()
             End Try
         End Using
     End Sub
