@@ -12,7 +12,7 @@ Public Class Form1
     Private spellchecker_path As String
 
     <DllImport("kernel32", SetLastError:=True)> _
-    Public Shared Sub Sleep(ByVal dwMilliseconds As Long)
+    Public Shared Sub Sleep(ByVal dwMilliseconds As Integer)
     End Sub
 
     Private Sub menu_about_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_about.Click
